@@ -122,7 +122,7 @@ Partial Class MainForm
 		'
 		Me.ButtonPrintGraphics.Location = New System.Drawing.Point(132, 163)
 		Me.ButtonPrintGraphics.Name = "ButtonPrintGraphics"
-		Me.ButtonPrintGraphics.Size = New System.Drawing.Size(101, 20)
+		Me.ButtonPrintGraphics.Size = New System.Drawing.Size(101, 22)
 		Me.ButtonPrintGraphics.TabIndex = 6
 		Me.ButtonPrintGraphics.Text = "Print Graphics"
 		'
@@ -130,7 +130,7 @@ Partial Class MainForm
 		'
 		Me.ButtonPrintTagged.Location = New System.Drawing.Point(132, 137)
 		Me.ButtonPrintTagged.Name = "ButtonPrintTagged"
-		Me.ButtonPrintTagged.Size = New System.Drawing.Size(101, 20)
+		Me.ButtonPrintTagged.Size = New System.Drawing.Size(101, 22)
 		Me.ButtonPrintTagged.TabIndex = 5
 		Me.ButtonPrintTagged.Text = "Print Tagged"
 		'
@@ -146,7 +146,7 @@ Partial Class MainForm
 		'
 		Me.ButtonPrintDirect.Location = New System.Drawing.Point(132, 111)
 		Me.ButtonPrintDirect.Name = "ButtonPrintDirect"
-		Me.ButtonPrintDirect.Size = New System.Drawing.Size(101, 20)
+		Me.ButtonPrintDirect.Size = New System.Drawing.Size(101, 22)
 		Me.ButtonPrintDirect.TabIndex = 3
 		Me.ButtonPrintDirect.Text = "Print Direct"
 		'
@@ -185,7 +185,7 @@ Partial Class MainForm
 		'
 		Me.ButtonPrintBarcode.Location = New System.Drawing.Point(161, 179)
 		Me.ButtonPrintBarcode.Name = "ButtonPrintBarcode"
-		Me.ButtonPrintBarcode.Size = New System.Drawing.Size(72, 20)
+		Me.ButtonPrintBarcode.Size = New System.Drawing.Size(72, 22)
 		Me.ButtonPrintBarcode.TabIndex = 41
 		Me.ButtonPrintBarcode.Text = "Print"
 		'
@@ -304,7 +304,7 @@ Partial Class MainForm
 		'
 		Me.ButtonLoadImage.Location = New System.Drawing.Point(7, 220)
 		Me.ButtonLoadImage.Name = "ButtonLoadImage"
-		Me.ButtonLoadImage.Size = New System.Drawing.Size(72, 20)
+		Me.ButtonLoadImage.Size = New System.Drawing.Size(72, 22)
 		Me.ButtonLoadImage.TabIndex = 43
 		Me.ButtonLoadImage.Text = "Load"
 		'
@@ -324,7 +324,7 @@ Partial Class MainForm
 		'
 		Me.ButtonPrintImage.Location = New System.Drawing.Point(161, 219)
 		Me.ButtonPrintImage.Name = "ButtonPrintImage"
-		Me.ButtonPrintImage.Size = New System.Drawing.Size(72, 20)
+		Me.ButtonPrintImage.Size = New System.Drawing.Size(72, 22)
 		Me.ButtonPrintImage.TabIndex = 45
 		Me.ButtonPrintImage.Text = "Print"
 		'
