@@ -158,6 +158,7 @@ Partial Public Class MainForm
 	Private Sub ButtonPrintGraphics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintGraphics.Click
 		Dim printer As PrintDriverNet.Printer
 		printer = New PrintDriverNet.Printer()
+		Dim g As Graphics = Nothing
 		Try
 			If printer.OpenPrinter(False, "") < 0 Then
 				Throw New Exception("Failed to open printer connection.")
@@ -166,7 +167,6 @@ Partial Public Class MainForm
 			' Get printer page size.
 			printer.GetGraphicsPageSize(pageSize)
 			' Create graphics device context.
-			Dim g As Graphics
 			g = Graphics.FromHdc(printer.GetDC())
 			' Start document.
 			If printer.StartDoc("") < 0 Then
@@ -179,10 +179,12 @@ Partial Public Class MainForm
 				printer.EndDoc(True)
 				Throw New Exception("Failed to start graphics page.")
 			End If
-			g.FillRectangle(New SolidBrush(Color.White), 0, 0, pageSize.cx, pageSize.cy)
+			g.FillRectangle(Brushes.White, 0, 0, pageSize.cx, pageSize.cy)
 			' The layout rectangle is the page size, so text wraps at the page width and is cut
 			' off below the page height.
-			g.DrawString(TextBox.Text, New Font(FontFamily.GenericSerif, Convert.ToSingle(NumericUpDownFontSize.Value), FontStyle.Regular), New SolidBrush(Color.Black), New System.Drawing.RectangleF(0, 0, pageSize.cx, pageSize.cy))
+			Using font As New Font(FontFamily.GenericSerif, Convert.ToSingle(NumericUpDownFontSize.Value), FontStyle.Regular)
+				g.DrawString(TextBox.Text, font, Brushes.Black, New System.Drawing.RectangleF(0, 0, pageSize.cx, pageSize.cy))
+			End Using
 			' End page.
 			If printer.EndPage() < 0 Then
 				printer.EndDoc(True)
@@ -198,6 +200,7 @@ Partial Public Class MainForm
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
 		Finally
+			If g IsNot Nothing Then g.Dispose()
 			printer.Dispose()
 		End Try
 	End Sub
@@ -211,10 +214,6 @@ Partial Public Class MainForm
 		' The cast uses the list position, so the items added in MainForm_Load must stay in the
 		' same order as the values of the enum.
 		bp.eType = CType(comboBoxType.SelectedIndex, PrintDriverNet.Printer.EBarcodeType)
-		' MaxLength 2 on these text boxes limits input to two characters, such as 2 and 90 by
-		' default.
-		bp.nHorzSize = Convert.ToInt32(textBoxScale.Text)
-		bp.nHeight = Convert.ToInt32(textBoxHeight.Text)
 		' This cast also relies on the combo box order matching the enum order.
 		bp.eTextPosition = CType(comboBoxTextPosition.SelectedIndex, PrintDriverNet.Printer.EBarcodeTextPos)
 		bp.eTextFont = CType(comboBoxTextSize.SelectedIndex, PrintDriverNet.Printer.EBarcodeTextFont)
@@ -232,6 +231,10 @@ Partial Public Class MainForm
 		' changed.
 		bytes = System.Text.Encoding.ASCII.GetBytes(textBoxBarcodeData.Text)
 		Try
+			' MaxLength 2 on these text boxes limits input to two characters, such as 2 and 90 by
+			' default.
+			bp.nHorzSize = Convert.ToInt32(textBoxScale.Text)
+			bp.nHeight = Convert.ToInt32(textBoxHeight.Text)
 			If printer.OpenPrinter(False, "") < 0 Then
 				Throw New Exception("Failed to open printer connection.")
 			End If
@@ -252,6 +255,7 @@ Partial Public Class MainForm
 		If OpenFileDialogImage.ShowDialog() = DialogResult.OK Then
 			' A Bitmap built from a file keeps that file open while the image is in use.
 			Dim image As New Bitmap(OpenFileDialogImage.FileName)
+			If PictureBoxImage.Image IsNot Nothing Then PictureBoxImage.Image.Dispose()
 			PictureBoxImage.Image = image
 		End If
 	End Sub
@@ -259,6 +263,7 @@ Partial Public Class MainForm
 	Private Sub ButtonPrintImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintImage.Click
 		Dim printer As PrintDriverNet.Printer
 		printer = New PrintDriverNet.Printer()
+		Dim g As Graphics = Nothing
 		Try
 			' This check comes before OpenPrinter, so no connection is opened when nothing is
 			' loaded.
@@ -272,7 +277,6 @@ Partial Public Class MainForm
 			' Get printer page size.
 			printer.GetGraphicsPageSize(pageSize)
 			' Create graphics device context.
-			Dim g As Graphics
 			g = Graphics.FromHdc(printer.GetDC())
 			' Start document.
 			If printer.StartDoc("") < 0 Then
@@ -298,7 +302,7 @@ Partial Public Class MainForm
 				Dim sourceRect, destRect As Rectangle
 				sourceRect = New Rectangle(0, 0, PictureBoxImage.Image.Width, height)
 				destRect = New Rectangle(0, currentHeight, PictureBoxImage.Image.Width, height)
-				g.FillRectangle(New SolidBrush(Color.White), 0, 0, pageSize.cx, pageSize.cy)
+				g.FillRectangle(Brushes.White, 0, 0, pageSize.cx, pageSize.cy)
 				' The slice starting at currentHeight in the image is drawn at the top of the
 				' page, at full image width and without scaling.
 				g.DrawImage(PictureBoxImage.Image, sourceRect, destRect, GraphicsUnit.Pixel)
@@ -319,6 +323,7 @@ Partial Public Class MainForm
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
 		Finally
+			If g IsNot Nothing Then g.Dispose()
 			printer.Dispose()
 		End Try
 	End Sub

@@ -112,6 +112,9 @@ Public Class MainFormTests
 		Find(Of TabControl)("TabControl").SelectedIndex = 1
 		Find(Of ComboBox)("comboBoxType").SelectedIndex = 2
 		Find(Of TextBox)("textBoxBarcodeData").Text = "4006381333931"
+		Find(Of TextBox)("textBoxScale").Text = ""
+		Assert.Equal("Input string was not in a correct format.", Answer(AddressOf Find(Of Button)("ButtonPrintBarcode").PerformClick, Sub(box) box.Close()))
+		Assert.Empty(Written())
 		Find(Of TextBox)("textBoxScale").Text = "3"
 		Find(Of TextBox)("textBoxHeight").Text = "50"
 		Find(Of ComboBox)("comboBoxTextPosition").SelectedIndex = 2
