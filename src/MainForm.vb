@@ -299,13 +299,13 @@ Partial Public Class MainForm
 				Else
 					height = pageSize.cy
 				End If
-				Dim sourceRect, destRect As Rectangle
-				sourceRect = New Rectangle(0, 0, PictureBoxImage.Image.Width, height)
-				destRect = New Rectangle(0, currentHeight, PictureBoxImage.Image.Width, height)
+				Dim destRect, sourceRect As Rectangle
+				destRect = New Rectangle(0, 0, PictureBoxImage.Image.Width, height)
+				sourceRect = New Rectangle(0, currentHeight, PictureBoxImage.Image.Width, height)
 				g.FillRectangle(Brushes.White, 0, 0, pageSize.cx, pageSize.cy)
 				' The slice starting at currentHeight in the image is drawn at the top of the
 				' page, at full image width and without scaling.
-				g.DrawImage(PictureBoxImage.Image, sourceRect, destRect, GraphicsUnit.Pixel)
+				g.DrawImage(PictureBoxImage.Image, destRect, sourceRect, GraphicsUnit.Pixel)
 				currentHeight = currentHeight + height
 				' End page.
 				If printer.EndPage() < 0 Then
